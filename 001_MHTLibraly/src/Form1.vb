@@ -25,8 +25,8 @@ Public Class Form1
         Dim cmb_items As String '検索した値を格納するString
         ComboBox1.Items.Clear()
         For Each cmb_items In System.IO.Directory.GetDirectories(CurDir)
-            ' Keeps the text after the last backslash, e.g. "C:\app\Lib\Works" gives "Works".
-            cmb_items = Mid(cmb_items, InStrRev(cmb_items, "\") + 1)
+            ' Keeps the text after the last directory separator, e.g. "C:\app\Lib\Works" gives "Works".
+            cmb_items = Mid(cmb_items, InStrRev(cmb_items, System.IO.Path.DirectorySeparatorChar) + 1)
             ComboBox1.Items.Add(cmb_items)
         Next
     End Sub
@@ -35,7 +35,7 @@ Public Class Form1
         Dim [lib] As String
         ListBox1.Items.Clear()
         For Each [lib] In System.IO.Directory.GetFiles(CurDir & "\" & ComboBox1.Text)
-            [lib] = Mid([lib], InStrRev([lib], "\") + 1)
+            [lib] = Mid([lib], InStrRev([lib], System.IO.Path.DirectorySeparatorChar) + 1)
             ' Removes ".mht" wherever it appears, not only at the end, so "a.mht.mht" lists as
             ' "a". DelLib and LoadMHT add ".mht" back to rebuild the path, so open and delete only
             ' work when this round-trips.
