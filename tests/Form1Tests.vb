@@ -54,6 +54,55 @@ Public Class Form1Tests
         Assert.Empty(Form.ListBox1.Items)
     End Sub
 
+    Private Sub Raise(ByVal control As Control, ByVal name As String, ByVal e As EventArgs)
+        GetType(Control).GetMethod(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(control, {e})
+        Application.DoEvents()
+    End Sub
+
+    Private Sub Browse(ByVal address As String)
+        Form.TextBox1.Text = address
+        Raise(Form.TextBox1, "OnKeyDown", New KeyEventArgs(Keys.Enter))
+    End Sub
+
+    <Fact>
+    Public Sub EnterBrowsesToTheTypedAddress()
+        Show()
+        Browse("mhtlib.example/a")
+        Assert.Equal("http://mhtlib.example/a", Form.TextBox1.Text)
+        Assert.Equal(New Uri("http://mhtlib.example/a"), Form.WebBrowser1.Url)
+    End Sub
+
+    <Fact>
+    Public Sub DoubleClickOpensTheSavedPage()
+        Dim page As String = IO.Path.Combine(Dir, "Lib", "Works", "b.mht")
+        IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(page))
+        IO.File.WriteAllText(page, "")
+        Show()
+        Form.ListBox1.SelectedItem = "b"
+        Raise(Form.ListBox1, "OnDoubleClick", EventArgs.Empty)
+        Assert.Equal(page, New Uri(Form.TextBox1.Text).LocalPath)
+        Assert.Equal(page, Form.WebBrowser1.Url.LocalPath)
+    End Sub
+
+    <Fact>
+    Public Sub HomeGoesToTheHomeUriSetting()
+        Show()
+        Browse("http://mhtlib.example/a")
+        Form.ToolStripButton4.PerformClick()
+        Application.DoEvents()
+        Assert.Equal(Global.MHTLibraly.My.MySettings.Default.HomeUri, Form.TextBox1.Text)
+    End Sub
+
+    <Fact>
+    Public Sub BackGoesToThePageBefore()
+        Show()
+        Browse("http://mhtlib.example/a")
+        Browse("http://mhtlib.example/b")
+        Form.ToolStripButton6.PerformClick()
+        Application.DoEvents()
+        Assert.Equal("http://mhtlib.example/a", Form.TextBox1.Text)
+    End Sub
+
     <Fact>
     Public Sub VersionInfoOpensAboutBox()
         Show()
