@@ -29,6 +29,7 @@ Partial Class Form1
         Me.MHT保存ToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.ライブラリ削除ToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.フォルダ新規作成ToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
+        Me.フォルダ削除ToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.ToolStripSeparator1 = New System.Windows.Forms.ToolStripSeparator
         Me.終了ToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.検索ToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
@@ -75,7 +76,7 @@ Partial Class Form1
         '
         'ライブラリToolStripMenuItem
         '
-        Me.ライブラリToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.MHT保存ToolStripMenuItem, Me.ライブラリ削除ToolStripMenuItem, Me.フォルダ新規作成ToolStripMenuItem, Me.ToolStripSeparator1, Me.終了ToolStripMenuItem})
+        Me.ライブラリToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.MHT保存ToolStripMenuItem, Me.ライブラリ削除ToolStripMenuItem, Me.フォルダ新規作成ToolStripMenuItem, Me.フォルダ削除ToolStripMenuItem, Me.ToolStripSeparator1, Me.終了ToolStripMenuItem})
         Me.ライブラリToolStripMenuItem.Name = "ライブラリToolStripMenuItem"
         Me.ライブラリToolStripMenuItem.Size = New System.Drawing.Size(80, 22)
         Me.ライブラリToolStripMenuItem.Text = "ライブラリ"
@@ -97,6 +98,12 @@ Partial Class Form1
         Me.フォルダ新規作成ToolStripMenuItem.Name = "フォルダ新規作成ToolStripMenuItem"
         Me.フォルダ新規作成ToolStripMenuItem.Size = New System.Drawing.Size(172, 22)
         Me.フォルダ新規作成ToolStripMenuItem.Text = "フォルダ新規作成"
+        '
+        'フォルダ削除ToolStripMenuItem
+        '
+        Me.フォルダ削除ToolStripMenuItem.Name = "フォルダ削除ToolStripMenuItem"
+        Me.フォルダ削除ToolStripMenuItem.Size = New System.Drawing.Size(172, 22)
+        Me.フォルダ削除ToolStripMenuItem.Text = "フォルダ削除"
         '
         'ToolStripSeparator1
         '
@@ -279,6 +286,7 @@ Partial Class Form1
     Friend WithEvents ライブラリToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents MHT保存ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents フォルダ新規作成ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents フォルダ削除ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents 終了ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ToolStripButton2 As System.Windows.Forms.ToolStripButton

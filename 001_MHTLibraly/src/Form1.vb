@@ -36,10 +36,9 @@ Public Class Form1
         ListBox1.Items.Clear()
         For Each [lib] In System.IO.Directory.GetFiles(CurDir & "\" & ComboBox1.Text)
             [lib] = Mid([lib], InStrRev([lib], System.IO.Path.DirectorySeparatorChar) + 1)
-            ' Removes ".mht" wherever it appears, not only at the end, so "a.mht.mht" lists as
-            ' "a". DelLib and LoadMHT add ".mht" back to rebuild the path, so open and delete only
-            ' work when this round-trips.
-            [lib] = [lib].Replace(".mht", "")
+            ' Removes only the trailing ".mht", so "a.mht.mht" lists as "a.mht". DelLib and LoadMHT
+            ' add ".mht" back to rebuild the path, so open and delete only work when this round-trips.
+            If [lib].EndsWith(".mht") Then [lib] = [lib].Remove([lib].Length - 4)
             ListBox1.Items.Add([lib])
         Next
     End Sub
@@ -63,9 +62,11 @@ Public Class Form1
         tmptitle = tmptitle.Replace("""", "")
         Dim ps As New ProcessStartInfo("CreatMHT.exe")
         ps.Arguments = """" & WebBrowser1.Url.ToString & """" & " " & """" & CurDir & "\" & ComboBox1.Text & "\" & tmptitle & ".mht" & """"
-        ' Start returns at once without waiting, so the .mht file may not exist yet when this
-        ' returns.
-        System.Diagnostics.Process.Start(ps)
+        ' Start returns at once without waiting; Process1_Exited refills the lists once
+        ' CreatMHT.exe has written the .mht file.
+        Process1.StartInfo = ps
+        Process1.EnableRaisingEvents = True
+        Process1.Start()
     End Sub
 
     ''' <summary>
@@ -152,13 +153,14 @@ Public Class Form1
 
     End Sub
 
-    Private Sub フォルダ削除ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub フォルダ削除ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles フォルダ削除ToolStripMenuItem.Click
         FolderBrowserDialog1.SelectedPath = CurDir
         Dim FolderName As Object = FolderBrowserDialog1.ShowDialog
         If FolderName = Windows.Forms.DialogResult.Cancel Then
             Exit Sub
         End If
         System.IO.Directory.Delete(FolderBrowserDialog1.SelectedPath)
+        Call LoadCombo()
 
     End Sub
 End Class
