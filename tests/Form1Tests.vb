@@ -20,6 +20,13 @@ Public Class Form1Tests
         Form = New Form1
     End Sub
 
+    ''' <summary>Makes an empty saved page in Lib\folder and returns its path.</summary>
+    Private Function SavedPage(ByVal folder As String, ByVal file As String) As String
+        Dim page As String = IO.Path.Combine(IO.Directory.CreateDirectory(IO.Path.Combine(Dir, "Lib", folder)).FullName, file)
+        IO.File.WriteAllText(page, "")
+        Return page
+    End Function
+
     Private Sub Show()
         Form.Show()
         Application.DoEvents()
@@ -36,8 +43,7 @@ Public Class Form1Tests
 
     <Fact>
     Public Sub StartMakesWorksAndListsItsPages()
-        IO.Directory.CreateDirectory(IO.Path.Combine(Dir, "Lib", "Works"))
-        IO.File.WriteAllText(IO.Path.Combine(Dir, "Lib", "Works", "b.mht"), "")
+        SavedPage("Works", "b.mht")
         Show()
         Assert.True(IO.Directory.Exists(IO.Path.Combine(Dir, "Lib", "Works")))
         Assert.Equal({"Works"}, Form.ComboBox1.Items.Cast(Of String))
@@ -47,8 +53,7 @@ Public Class Form1Tests
 
     <Fact>
     Public Sub ChoosingAnotherFolderListsItsPages()
-        IO.Directory.CreateDirectory(IO.Path.Combine(Dir, "Lib", "News"))
-        IO.File.WriteAllText(IO.Path.Combine(Dir, "Lib", "News", "n.mht"), "")
+        SavedPage("News", "n.mht")
         Show()
         Form.ComboBox1.SelectedItem = "News"
         Assert.Equal({"n"}, Form.ListBox1.Items.Cast(Of String))
@@ -76,9 +81,7 @@ Public Class Form1Tests
 
     <Fact>
     Public Sub DoubleClickOpensTheSavedPage()
-        Dim page As String = IO.Path.Combine(Dir, "Lib", "Works", "b.mht")
-        IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(page))
-        IO.File.WriteAllText(page, "")
+        Dim page As String = SavedPage("Works", "b.mht")
         Show()
         Form.ListBox1.SelectedItem = "b"
         Raise(Form.ListBox1, "OnDoubleClick", EventArgs.Empty)
@@ -166,9 +169,7 @@ Public Class Form1Tests
 
     <Fact>
     Public Sub DeleteAsksAndOkDeletesWhileCancelKeeps()
-        Dim page As String = IO.Path.Combine(Dir, "Lib", "Works", "b.mht")
-        IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(page))
-        IO.File.WriteAllText(page, "")
+        Dim page As String = SavedPage("Works", "b.mht")
         Show()
         Form.ListBox1.SelectedItem = "b"
         Answer("Cancel")
@@ -202,9 +203,7 @@ Public Class Form1Tests
 
     <Fact>
     Public Sub PageTitledWithMhtListsWholeAndOpensItsFile()
-        Dim page As String = IO.Path.Combine(Dir, "Lib", "Works", "a.mht.mht")
-        IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(page))
-        IO.File.WriteAllText(page, "")
+        Dim page As String = SavedPage("Works", "a.mht.mht")
         Show()
         Assert.Equal({"a.mht"}, Form.ListBox1.Items.Cast(Of String))
         Form.ListBox1.SelectedItem = "a.mht"
