@@ -5,10 +5,9 @@ Module Module1
 
     <STAThread()> _
     Sub Main(ByVal cmd() As String)
-        Dim src As New MHT
         ' Expects the URL first, then the output path; fewer than two arguments throws
         ' IndexOutOfRangeException.
-        src.CreateMHT(cmd(0), cmd(1))
+        MHT.CreateMHT(cmd(0), cmd(1))
     End Sub
 
     Public Class MHT
