@@ -124,11 +124,10 @@ Public Class Form1
 
     Sub LoadMHT()
         Dim url As String = CurDir & "\" & ComboBox1.Text & "\" & ListBox1.Text & ".mht"
-        TextBox1.Text = url.ToString
+        TextBox1.Text = url
 
 
-        Dim uri As Uri = New Uri(url)
-        WebBrowser1.Url = uri
+        WebBrowser1.Url = New Uri(url)
     End Sub
 
     Private Sub 終了ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 終了ToolStripMenuItem.Click
