@@ -109,8 +109,7 @@ Public Class Form1
     End Sub
     Sub DelLib()
         Dim filepath As String = CurDir & "\" & ComboBox1.Text & "\" & ListBox1.Text & ".mht"
-        Dim chk As Object = MessageBox.Show("削除しますか？", "削除", MessageBoxButtons.OKCancel)
-        If chk = vbCancel Then
+        If MessageBox.Show("削除しますか？", "削除", MessageBoxButtons.OKCancel) = Windows.Forms.DialogResult.Cancel Then
             Exit Sub
         End If
         System.IO.File.Delete(filepath)
@@ -154,8 +153,7 @@ Public Class Form1
 
     Private Sub フォルダ削除ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles フォルダ削除ToolStripMenuItem.Click
         FolderBrowserDialog1.SelectedPath = CurDir
-        Dim FolderName As Object = FolderBrowserDialog1.ShowDialog
-        If FolderName = Windows.Forms.DialogResult.Cancel Then
+        If FolderBrowserDialog1.ShowDialog = Windows.Forms.DialogResult.Cancel Then
             Exit Sub
         End If
         System.IO.Directory.Delete(FolderBrowserDialog1.SelectedPath)
